@@ -26,15 +26,14 @@ Public Class frmPrincipal
         System.Environment.SetEnvironmentVariable("Path", ambiente + ";" + txtFirebird.Text)
 
         'Gera o nome do Arquivo da cópia de segurança
-        Dim NomeArquivo As String = txtBanco.Text.Replace(".GDB", ".BKP." + DateAndTime.Now.ToShortDateString.ToString)
+        ' The short date follows the current culture and may contain "/", which would be read as a
+        ' folder separator, so the date's own "/" become "-". For example, dd/MM/yyyy becomes dd-MM-yyyy.
+        Dim NomeArquivo As String = txtBanco.Text.Replace(".GDB", ".BKP." + DateAndTime.Now.ToShortDateString.ToString.Replace("/", "-"))
         ' The ".GDB" match is case-sensitive. When it is absent, nothing was replaced, so the
         ' suffix is appended to the full name instead.
         If NomeArquivo = txtBanco.Text Then
-            NomeArquivo = txtBanco.Text + ".BKP." + DateAndTime.Now.ToShortDateString.ToString
+            NomeArquivo = txtBanco.Text + ".BKP." + DateAndTime.Now.ToShortDateString.ToString.Replace("/", "-")
         End If
-        ' The short date follows the current culture and may contain "/", which would be read as a
-        ' folder separator. For example, dd/MM/yyyy becomes dd-MM-yyyy.
-        NomeArquivo = NomeArquivo.Replace("/", "-")
 
         'Verifica se já existe arquivo de cópia de segurança para o dia atual
         If System.IO.File.Exists(NomeArquivo) Then
