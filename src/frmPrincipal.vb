@@ -66,17 +66,17 @@ Public Class frmPrincipal
         End If
 
         'Manda ONLine o banco para uso novamente
-        bancoOnLine()
+        If Not bancoOnLine() Then Exit Sub
 
-        ' This runs even when bancoOnLine failed, since it handles its own errors. Close releases
-        ' the handle of the empty file.
+        ' This runs only when bancoOnLine succeeded. Close releases the handle of the empty file.
         System.IO.File.Create(txtDiretorio.Text.Trim() + "\ForceUpdateBanco.sys").Close()
     End Sub
 
     ''' <summary>
     ''' Sends the GFIX online command through cmd.exe and reports any failure in a message box.
+    ''' Returns whether the command succeeded.
     ''' </summary>
-    Private Sub bancoOnLine()
+    Private Function bancoOnLine() As Boolean
         Try
             Dim myProcess As New Process()
             Dim myProcessStartInfo As New ProcessStartInfo()
@@ -86,21 +86,33 @@ Public Class frmPrincipal
             myProcess.StartInfo.CreateNoWindow = False
             myProcess.StartInfo.RedirectStandardOutput = True
             myProcess.StartInfo.RedirectStandardInput = True
+            myProcess.StartInfo.RedirectStandardError = True
 
             myProcess.Start()
 
             Dim myStreamWriter As System.IO.StreamWriter = myProcess.StandardInput
 
-            myStreamWriter.WriteLine("GFIX -user sysdba -pass masterkey -online """ & txtBanco.Text.Trim() & """")
+            myStreamWriter.WriteLine("GFIX -user " & My.Settings.Usuario & " -pass " & My.Settings.Senha & " -online """ & txtBanco.Text.Trim() & """")
             ' Closing standard input lets cmd.exe exit after the command, so ReadToEnd below can
             ' return.
             myStreamWriter.Close()
 
             Dim mystrOutput As String = myProcess.StandardOutput.ReadToEnd()
+            ' GFIX and cmd.exe report their errors on standard error.
+            Dim mystrErro As String = myProcess.StandardError.ReadToEnd()
+            myProcess.WaitForExit()
+            myProcess.Close()
+
+            If mystrErro <> "" Then
+                MsgBox("Erro ao colocar o banco OnLine: " & mystrErro)
+                Return False
+            End If
+            Return True
         Catch e As Exception
             MsgBox("Erro ao colocar o banco OnLine: " & e.Message)
+            Return False
         End Try
-    End Sub
+    End Function
 
     Private Sub btnBanco_Click(sender As Object, e As EventArgs) Handles btnBanco.Click
         If OpenFileDialog.ShowDialog = Windows.Forms.DialogResult.OK Then

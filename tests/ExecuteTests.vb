@@ -81,6 +81,14 @@ Public Class ExecuteTests
     End Sub
 
     <Test>
+    Public Sub FailureToBringOnlineIsShownAndNotFlagged()
+        Prepare("TEST.GDB", "TEST")
+        File.WriteAllText(database, "not a database")
+        Assert.That(Execute(Click("OK")).Single(), Does.StartWith("Erro ao colocar o banco OnLine: "))
+        Assert.That(File.Exists(flag), [Is].False)
+    End Sub
+
+    <Test>
     Public Sub EachBadPathIsRefused()
         Prepare("TEST.GDB", "TEST")
         Dim fields = {form.txtDiretorio, form.txtBanco, form.txtFirebird}
