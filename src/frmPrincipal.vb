@@ -28,11 +28,11 @@ Public Class frmPrincipal
         'Gera o nome do Arquivo da cópia de segurança
         ' The short date follows the current culture and may contain "/", which would be read as a
         ' folder separator, so the date's own "/" become "-". For example, dd/MM/yyyy becomes dd-MM-yyyy.
-        Dim NomeArquivo As String = txtBanco.Text.Replace(".GDB", ".BKP." + DateAndTime.Now.ToShortDateString.ToString.Replace("/", "-"))
+        Dim NomeArquivo As String = txtBanco.Text.Replace(".GDB", ".BKP." + DateAndTime.Now.ToShortDateString.Replace("/", "-"))
         ' The ".GDB" match is case-sensitive. When it is absent, nothing was replaced, so the
         ' suffix is appended to the full name instead.
         If NomeArquivo = txtBanco.Text Then
-            NomeArquivo = txtBanco.Text + ".BKP." + DateAndTime.Now.ToShortDateString.ToString.Replace("/", "-")
+            NomeArquivo = txtBanco.Text + ".BKP." + DateAndTime.Now.ToShortDateString.Replace("/", "-")
         End If
 
         'Verifica se já existe arquivo de cópia de segurança para o dia atual
@@ -79,7 +79,6 @@ Public Class frmPrincipal
     Private Function bancoOnLine() As Boolean
         Try
             Dim myProcess As New Process()
-            Dim myProcessStartInfo As New ProcessStartInfo()
 
             myProcess.StartInfo.FileName = "cmd.exe"
             myProcess.StartInfo.UseShellExecute = False
@@ -116,7 +115,7 @@ Public Class frmPrincipal
 
     Private Sub btnBanco_Click(sender As Object, e As EventArgs) Handles btnBanco.Click
         If OpenFileDialog.ShowDialog = Windows.Forms.DialogResult.OK Then
-            txtBanco.Text = OpenFileDialog.FileName().ToString
+            txtBanco.Text = OpenFileDialog.FileName
         End If
     End Sub
 
