@@ -28,11 +28,12 @@ Public Class frmPrincipal
         'Gera o nome do Arquivo da cópia de segurança
         ' The short date follows the current culture and may contain "/", which would be read as a
         ' folder separator, so the date's own "/" become "-". For example, dd/MM/yyyy becomes dd-MM-yyyy.
-        Dim NomeArquivo As String = txtBanco.Text.Replace(".GDB", ".BKP." + DateAndTime.Now.ToShortDateString.Replace("/", "-"))
+        Dim Sufixo As String = ".BKP." + DateAndTime.Now.ToShortDateString.Replace("/", "-")
+        Dim NomeArquivo As String = txtBanco.Text.Replace(".GDB", Sufixo)
         ' The ".GDB" match is case-sensitive. When it is absent, nothing was replaced, so the
         ' suffix is appended to the full name instead.
         If NomeArquivo = txtBanco.Text Then
-            NomeArquivo = txtBanco.Text + ".BKP." + DateAndTime.Now.ToShortDateString.Replace("/", "-")
+            NomeArquivo = txtBanco.Text + Sufixo
         End If
 
         'Verifica se já existe arquivo de cópia de segurança para o dia atual
